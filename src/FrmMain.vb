@@ -369,6 +369,8 @@ Public Class FrmMain : Implements IProcessStation
             ''当日志内容超过256行时删除最早的一行
             If .Lines.Length > 256 Then
                 .ReadOnly = False   ''设置允许编辑
+                ' Under Mono the SelectionLength set below is lost unless the old selection is cleared first.
+                .SelectionLength = 0
                 .SelectionStart = 0
                 .SelectionLength = .GetFirstCharIndexFromLine(1)
                 .SelectedText = String.Empty
