@@ -23,12 +23,13 @@ Namespace UTSModule.DbConnect
         End Function
 
         ''' <summary>
-        ''' Appends one row to a table, writing the header line first when the table is new.
+        ''' Appends one row to a table, writing the header line of the column names first when the
+        ''' table is new.
         ''' </summary>
-        Friend Shared Sub AppendRow(tableName As String, header As String, ParamArray fields As Object())
+        Friend Shared Sub AppendRow(tableName As String, columnNames As String(), ParamArray fields As Object())
             Dim fileName As String = Path.Combine(StoreFolder, tableName)
             Dim text As String = String.Join(ControlChars.Tab, fields) & Environment.NewLine
-            If Not File.Exists(fileName) Then text = header & Environment.NewLine & text
+            If Not File.Exists(fileName) Then text = String.Join(ControlChars.Tab, columnNames) & Environment.NewLine & text
             File.AppendAllText(fileName, text)
         End Sub
 
@@ -38,7 +39,7 @@ Namespace UTSModule.DbConnect
         ''' </summary>
         Public Shared Sub SaveOtherSn(snList As List(Of String), processStation As Station.ProcessStation, testResult As Test.TestResult)
             For Each sn As String In snList
-                AppendRow("OtherSn.txt", "Sn" & ControlChars.Tab & "DUT_SN" & ControlChars.Tab & "Project" & ControlChars.Tab & "Station",
+                AppendRow("OtherSn.txt", {"Sn", "DUT_SN", "Project", "Station"},
                           sn, testResult.DUT_SN, processStation.ParentProject.Name, processStation.Name)
             Next
         End Sub

@@ -92,7 +92,7 @@ Namespace UTSModule
         Public Sub CommitTestResult(withCustomRecords As Boolean)
             Dim records As New List(Of String)
             If withCustomRecords Then TestResult.CustomRecords.ForEach(Sub(r) records.Add(r.Key & "=" & r.Value))
-            DbConnector.AppendRow("TestResults.txt", String.Join(ControlChars.Tab, {"Project", "Station", "LineID", "StartTime", "DUT_SN", "Result", "CustomRecords", "User"}),
+            DbConnector.AppendRow("TestResults.txt", {"Project", "Station", "LineID", "StartTime", "DUT_SN", "Result", "CustomRecords", "User"},
                                   ProcessStation.ParentProject.Name, ProcessStation.Name, TestResult.ProductionLineID,
                                   TestResult.StartTime.ToString("yyyy-MM-dd HH:mm:ss", CultureInfo.InvariantCulture), TestResult.DUT_SN,
                                   TestResult.TestResult, String.Join(";", records), Account.UserName)
