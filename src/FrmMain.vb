@@ -284,9 +284,9 @@ Public Class FrmMain : Implements IProcessStation
         Next
 
         Dim tempString As String = assemblyString.ToString
-        ' The length is checked before the last comma is removed. Two 63-character parts give 128
-        ' characters and are rejected, although the stored value would be 127.
-        If tempString.Length >= 128 Then
+        ' The last comma is removed below and not stored, so it is not counted. Two 63-character
+        ' parts give 128 characters here and are stored as 127.
+        If tempString.Length - 1 >= 128 Then
             MsgBox("整机序号超过128个字符,无法录入,请联系管理员！")
             Return
         Else
@@ -300,16 +300,16 @@ Public Class FrmMain : Implements IProcessStation
 
         Dim isSaved As Boolean
         Try
-            ' Any exception in filling, committing or saving the serials counts as Fail. An
-            ' exception from SaveOtherSn comes after CommitTestResult has already run.
+            ' An exception in filling or committing counts as Fail. Once CommitTestResult has run
+            ' the record is stored as Pass, so an exception from SaveOtherSn shows its message but
+            ' counts as Pass.
             FillTestResult(barcodeString, tempString)
             _utsApp.CommitTestResult(True)
+            isSaved = True
             ''保存为单机BARCODE作为DUT_SN，整机序号记录在example内的其他序号里
             DbConnector.SaveOtherSn(snList, _utsApp.ProcessStation, _utsApp.TestResult)
-            isSaved = True
         Catch ex As Exception
             MsgBox(String.Format("测试结果录入失败：{0}", ex.Message))
-            isSaved = False
         End Try
 
         ' The Static value keeps its count across calls. After 9999 it wraps to 0, so the D4

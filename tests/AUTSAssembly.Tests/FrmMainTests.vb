@@ -12,8 +12,11 @@ Public Class FrmMainTests
         Return If(File.Exists(fileName), File.ReadAllLines(fileName).Skip(1).ToArray(), New String() {})
     End Function
 
+    Private Shared ReadOnly OtherSnFile As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Store", "OtherSn.txt")
+
     <SetUp>
     Public Sub SetUp()
+        If Directory.Exists(OtherSnFile) Then Directory.Delete(OtherSnFile)
         For Each tableName As String In {"TestResults.txt", "OtherSn.txt"}
             File.Delete(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Store", tableName))
         Next
@@ -220,15 +223,15 @@ Public Class FrmMainTests
     <Test>
     Public Sub Save_AssemblyOf128CharactersOrMore_IsRefused()
         OpenForm()
-        ' With their commas two parts of 63 characters make 128.
-        Assert.AreEqual("整机序号超过128个字符,无法录入,请联系管理员！", Save("SN1", New String("A"c, 63), New String("B"c, 63)))
+        ' Parts of 63 and 64 characters are stored as 128; two of 63 as 127.
+        Assert.AreEqual("整机序号超过128个字符,无法录入,请联系管理员！", Save("SN1", New String("A"c, 63), New String("B"c, 64)))
         Assert.AreEqual("Sum:0000", _form.TsLblCheckSum.Text)
-        Assert.IsNull(Save("SN1", New String("A"c, 63), New String("B"c, 62)))
+        Assert.IsNull(Save("SN1", New String("A"c, 63), New String("B"c, 63)))
         Assert.AreEqual("Sum:1", _form.TsLblCheckSum.Text)
     End Sub
 
     <Test>
-    Public Sub Save_FailedCommit_CountsFail()
+    Public Sub Save_FailedCommitCountsFail_FailedOtherSerialsCountsPass()
         OpenForm()
         Assert.IsNull(Save("SN1", "P1", "P2"))
         _form.CboProductionLines.Items.Add("Ghost")
@@ -240,5 +243,15 @@ Public Class FrmMainTests
         Assert.AreEqual("Yield:50.00%", _form.TssLblYield.Text)
         StringAssert.Contains("0002.BarcodeSn:SN2,AssemblySn:P3,P4,录入失败！", _form.RtxLog.Text)
         Assert.AreEqual(1, StoreLines("TestResults.txt").Length)
+
+        ' When only the other serials fail after the commit, the stored Pass is shown and counted.
+        File.Delete(OtherSnFile)
+        Directory.CreateDirectory(OtherSnFile)
+        _form.CboProductionLines.SelectedItem = "B-Line"
+        StringAssert.StartsWith("测试结果录入失败：", Save("SN3", "P5", "P6"))
+        Assert.AreEqual("SN3-Pass", _form.lab_Result.Text)
+        Assert.AreEqual("Pass:2", _form.TssLblPassCount.Text)
+        StringAssert.Contains("0003.BarcodeSn:SN3,AssemblySn:P5,P6,录入成功！", _form.RtxLog.Text)
+        Assert.AreEqual("Pass", StoreLines("TestResults.txt").Last().Split(ControlChars.Tab)(5))
     End Sub
 End Class
