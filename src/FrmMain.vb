@@ -69,7 +69,7 @@ Public Class FrmMain : Implements IProcessStation
         End If
     End Sub
 
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmMain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Needed so the line, station and barcode count written to My.Settings by the handlers are
         ' kept.
         My.Application.SaveMySettingsOnExit = True
@@ -158,7 +158,7 @@ Public Class FrmMain : Implements IProcessStation
     ''' </summary>
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
-    Private Sub Tb_FirstRecord_KeyDown(sender As Object, e As KeyEventArgs) Handles TxtFirstRecord.KeyDown
+    Private Sub TxtFirstRecord_KeyDown(sender As Object, e As KeyEventArgs) Handles TxtFirstRecord.KeyDown
         ' Other keys type normally; only Enter moves on.
         If e.KeyCode <> Keys.Enter Then Return
 
@@ -178,7 +178,7 @@ Public Class FrmMain : Implements IProcessStation
     ''' </summary>
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
-    Private Sub Tb_SecondRecord_KeyDown(sender As Object, e As KeyEventArgs) Handles TxtSecondRecord.KeyDown
+    Private Sub TxtSecondRecord_KeyDown(sender As Object, e As KeyEventArgs) Handles TxtSecondRecord.KeyDown
         If e.KeyCode <> Keys.Enter Then Return
 
         e.SuppressKeyPress = True
