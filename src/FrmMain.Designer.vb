@@ -44,7 +44,7 @@ Partial Class FrmMain
         Me.CboProductionLines = New System.Windows.Forms.ComboBox()
         Me.StatusStrip1 = New System.Windows.Forms.StatusStrip()
         Me.TssLblProductionLine = New System.Windows.Forms.ToolStripStatusLabel()
-        Me.TssLblStaion = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.TssLblStation = New System.Windows.Forms.ToolStripStatusLabel()
         Me.TsLblCheckSum = New System.Windows.Forms.ToolStripStatusLabel()
         Me.TssLblPassCount = New System.Windows.Forms.ToolStripStatusLabel()
         Me.TssLblFailCount = New System.Windows.Forms.ToolStripStatusLabel()
@@ -311,7 +311,7 @@ Partial Class FrmMain
         '
         'StatusStrip1
         '
-        Me.StatusStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TssLblProductionLine, Me.TssLblStaion, Me.TsLblCheckSum, Me.TssLblPassCount, Me.TssLblFailCount, Me.TssLblYield})
+        Me.StatusStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TssLblProductionLine, Me.TssLblStation, Me.TsLblCheckSum, Me.TssLblPassCount, Me.TssLblFailCount, Me.TssLblYield})
         Me.StatusStrip1.Location = New System.Drawing.Point(0, 563)
         Me.StatusStrip1.Name = "StatusStrip1"
         Me.StatusStrip1.Size = New System.Drawing.Size(880, 22)
@@ -325,12 +325,12 @@ Partial Class FrmMain
         Me.TssLblProductionLine.Size = New System.Drawing.Size(44, 17)
         Me.TssLblProductionLine.Text = "A-Line"
         '
-        'TssLblStaion
+        'TssLblStation
         '
-        Me.TssLblStaion.ForeColor = System.Drawing.Color.Black
-        Me.TssLblStaion.Name = "TssLblStaion"
-        Me.TssLblStaion.Size = New System.Drawing.Size(68, 17)
-        Me.TssLblStaion.Text = "BLV-12 A1"
+        Me.TssLblStation.ForeColor = System.Drawing.Color.Black
+        Me.TssLblStation.Name = "TssLblStation"
+        Me.TssLblStation.Size = New System.Drawing.Size(68, 17)
+        Me.TssLblStation.Text = "BLV-12 A1"
         '
         'TsLblCheckSum
         '
@@ -401,7 +401,7 @@ Partial Class FrmMain
     Friend WithEvents CboProductionLines As ComboBox
     Friend WithEvents StatusStrip1 As StatusStrip
     Friend WithEvents TssLblProductionLine As ToolStripStatusLabel
-    Friend WithEvents TssLblStaion As ToolStripStatusLabel
+    Friend WithEvents TssLblStation As ToolStripStatusLabel
     Friend WithEvents TsLblCheckSum As ToolStripStatusLabel
     Friend WithEvents TssLblPassCount As ToolStripStatusLabel
     Friend WithEvents TssLblFailCount As ToolStripStatusLabel

@@ -62,9 +62,9 @@ Public Class FrmMain : Implements IProcessStation
     ''' </summary>
     Public Sub UpdateStation(projectName As String, stationName As String) Implements IProcessStation.UpdateStation
         If String.IsNullOrWhiteSpace(projectName) OrElse String.IsNullOrWhiteSpace(stationName) Then
-            TssLblStaion.Text = "Invalid Station"
+            TssLblStation.Text = "Invalid Station"
         Else
-            TssLblStaion.Text = String.Format("{0} - {1}", projectName, stationName)
+            TssLblStation.Text = String.Format("{0} - {1}", projectName, stationName)
             lab_ModelName.Text = String.Format("{0} - {1}", projectName, stationName)
         End If
     End Sub

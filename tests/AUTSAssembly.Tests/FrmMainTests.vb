@@ -94,7 +94,7 @@ Public Class FrmMainTests
         OpenForm()
         CollectionAssert.AreEqual({"A-Line", "B-Line", "C-Line"}, _form.CboProductionLines.Items)
         Assert.AreEqual("B-Line", _form.CboProductionLines.Text)
-        Assert.AreEqual("SW-570 - A1", _form.TssLblStaion.Text)
+        Assert.AreEqual("SW-570 - A1", _form.TssLblStation.Text)
         Assert.IsTrue(_form.RadFour.Checked)
         StringAssert.Contains("User:" & Environment.UserName, _form.Text)
 
@@ -123,14 +123,14 @@ Public Class FrmMainTests
     Public Sub LoadingStation_BlankShowsInvalid_ChosenSetsLabelsAndSettings()
         _settings.Project = ""
         OpenForm()
-        Assert.AreEqual("Invalid Station", _form.TssLblStaion.Text)
+        Assert.AreEqual("Invalid Station", _form.TssLblStation.Text)
 
         Answer(Sub() _form.BtnOpenProject.PerformClick(),
                Sub(dialog)
                    dialog.Controls.OfType(Of ListBox)().First().SelectedItem = "BLV-12 - A2"
                    dialog.AcceptButton.PerformClick()
                End Sub)
-        Assert.AreEqual("BLV-12 - A2", _form.TssLblStaion.Text)
+        Assert.AreEqual("BLV-12 - A2", _form.TssLblStation.Text)
         Assert.AreEqual("BLV-12 - A2", _form.lab_ModelName.Text)
         Assert.AreEqual("BLV-12", _settings.Project)
         Assert.AreEqual("A2", _settings.ProcessStation)
