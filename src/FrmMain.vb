@@ -395,13 +395,12 @@ Public Class FrmMain : Implements IProcessStation
         ''单机BARCODE作为DUT_SN，整机序号记录在example内的其他序号里
         _utsApp.TestResult.ResetTestResult()
         ' Looks up the line by its display name; SaveTestResult has already rejected a blank name.
-        Dim productionLineId As Integer = _utsApp.ProductionLines(CboProductionLines.Text).ID
-        _utsApp.TestResult.ProductionLineID = productionLineId
+        _utsApp.TestResult.ProductionLineID = _utsApp.ProductionLines(CboProductionLines.Text).ID
         _utsApp.TestResult.StartTime = Now
         _utsApp.TestResult.DUT_SN = barcodeString
         _utsApp.TestResult.TestResult = UTS_Core.UTSModule.Test.TestResult.TestResultEnum.Pass
         ''将组合好的其他序号用特定键名进行保存，后续添加数据处理代码可对该键进行处理
-        _utsApp.TestResult.AddCustomRecord("AssemblySn", String.Format("{0}", assemblyString))
+        _utsApp.TestResult.AddCustomRecord("AssemblySn", assemblyString)
     End Sub
 
 
