@@ -7,18 +7,22 @@ Public Class FrmMainTests
     Private ReadOnly _settings As AUTS_Assembly.My.MySettings = AUTS_Assembly.My.MySettings.Default
     Private _form As FrmMain
 
+    Private Shared Function StorePath(tableName As String) As String
+        Return Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Store", tableName)
+    End Function
+
     Private Shared Function StoreLines(tableName As String) As String()
-        Dim fileName As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Store", tableName)
+        Dim fileName As String = StorePath(tableName)
         Return If(File.Exists(fileName), File.ReadAllLines(fileName).Skip(1).ToArray(), New String() {})
     End Function
 
-    Private Shared ReadOnly OtherSnFile As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Store", "OtherSn.txt")
+    Private Shared ReadOnly OtherSnFile As String = StorePath("OtherSn.txt")
 
     <SetUp>
     Public Sub SetUp()
         If Directory.Exists(OtherSnFile) Then Directory.Delete(OtherSnFile)
         For Each tableName As String In {"TestResults.txt", "OtherSn.txt"}
-            File.Delete(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Store", tableName))
+            File.Delete(StorePath(tableName))
         Next
         _settings.Project = "SW-570"
         _settings.ProcessStation = "A1"
